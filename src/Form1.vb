@@ -281,8 +281,7 @@ Public Class Form1
         If dr.Read Then
             ' Only the first row of TiempoBase is read. A null date falls back to now, which gives
             ' 0 months, and an empty table leaves hoy at today with the same result, so either
-            ' case blocks the closing. GuardarFechasCierre records into HistoricoFechasCierre, not
-            ' into this table.
+            ' case blocks the closing. GuardarFechasCierre writes the closing date here.
             hoy = IIf(IsDBNull(dr("ulFechaCierre")), Date.Now, dr("ulFechaCierre"))
         End If
 
@@ -1009,9 +1008,9 @@ Public Class Form1
 
             ComAutomationHelper.ConvertFileWithCom(rutaOriginal, passwordBD, rutaBase, passwordBD, ComAutomationHelper.ComOptions.Option256, True)
 
-            If IO.File.Exists(rutaOriginal & "-" & System.DateTime.Now.Day & "-" & System.DateTime.Now.Month & "-" & System.DateTime.Now.Year & ".mdb") Then
+            If IO.File.Exists(Application.StartupPath & "\Copias\" & nombreBd & "Semanal" & System.DateTime.Now.Day & "-" & System.DateTime.Now.Month & "-" & System.DateTime.Now.Year & ".mdb") Then
 
-                My.Computer.FileSystem.DeleteFile(rutaOriginal & "-" & System.DateTime.Now.Day & "-" & System.DateTime.Now.Month & "-" & System.DateTime.Now.Year & ".mdb")
+                My.Computer.FileSystem.DeleteFile(Application.StartupPath & "\Copias\" & nombreBd & "Semanal" & System.DateTime.Now.Day & "-" & System.DateTime.Now.Month & "-" & System.DateTime.Now.Year & ".mdb")
 
             End If
             ' The archive's old file gets "Semanal" between the name and the date, with no hyphen
@@ -1126,9 +1125,9 @@ Public Class Form1
         If dr.Read Then
 
 
-            ' Only the first row read counts: a numCierre of 3 there gives 4, a null gives 2, and
-            ' an empty table inserts 1 through the Else branch.
-            numCierre = IIf(IsDBNull(dr("numCierre")), 1, dr("numCierre"))
+            ' The highest numCierre gives the next one: 3 gives 4, only nulls give 2, and an empty
+            ' table inserts 1 through the Else branch.
+            numCierre = IIf(IsDBNull(dt.Compute("MAX(numCierre)", "")), 1, dt.Compute("MAX(numCierre)", ""))
             numCierre = numCierre + 1
 
             Dim comand As New OleDbCommand("INSERT INTO HistoricoFechasCierre (FechaInforme,FechaCierre,numCierre) values ('" & Date.Now.ToString("MM/dd/yyyy") & "','" & Date.Now.ToString("MM/dd/yyyy") & "'," & numCierre & ")", conexionnomina)
@@ -1141,6 +1140,11 @@ Public Class Form1
             comand.Dispose()
         End If
 
+
+        Dim actualizar As New OleDbCommand("UPDATE TiempoBase SET ulFechaCierre = @fecha", conexionnomina)
+        actualizar.Parameters.AddWithValue("@fecha", Date.Now.Date)
+        actualizar.ExecuteNonQuery()
+        actualizar.Dispose()
 
         dr.Close()
         conexionnomina.Close()

@@ -127,6 +127,30 @@ Public Class CierreTests
     End Sub
 
     <Fact>
+    Public Sub ElCierreSeAnotaConElNumeroSiguienteYNoSeRepiteEnElAnio()
+        CrearBase(Base(Privado, "Hosteleria"), ventas.Concat({
+                  "INSERT INTO Empleados VALUES ('Director', 831, 'clave')",
+                  "INSERT INTO TiempoBase VALUES ('" & Hace(13) & "')",
+                  "INSERT INTO HistoricoFechasCierre VALUES ('" & Hace(26) & "', '" & Hace(26) & "', 1), ('" & Hace(13) & "', '" & Hace(13) & "', 2)"}).ToArray())
+        Dim ventana As New Form1
+        ventana.Show()
+        ventana.cmdAceptarEliminarDatosPrueba.PerformClick()
+        ventana.txtClave.Text = "clave"
+        Assert.Equal({"El proceso ha finalizado"}, Mensajes(Sub() ventana.Button1.PerformClick()))
+
+        ventana.Close()
+        Assert.Equal(Date.Now.ToString("yyyy-MM-dd 00:00:00") & "|3", Consultar(Base(Privado, "Hosteleria"), "SELECT FechaCierre || '|' || numCierre FROM HistoricoFechasCierre WHERE numCierre > 2"))
+
+        ' The next start lists the closing and refuses another one within the year.
+        Dim siguiente As New Form1
+        siguiente.Show()
+        Assert.Equal("3", siguiente.gridCierres.Rows(2).Cells(1).Value)
+        Assert.Equal({"Debe pasar un año para poder realizar la copia de seguridad. Consulte con el proveedor si tiene alguna duda."},
+                     Mensajes(Sub() siguiente.cmdAceptarEliminarDatosPrueba.PerformClick()))
+        siguiente.Close()
+    End Sub
+
+    <Fact>
     Public Sub CompactarDejaCadaBaseConSuNombreYLaAnteriorConFecha()
         CrearBase(Base(Privado, "Caribe"), ventas)
         CrearBase(Base(Copias, "Caribe"), "INSERT INTO VentasDoExtras VALUES (0, '" & Hace(30) & "')")
@@ -134,6 +158,8 @@ Public Class CierreTests
         ventana.ObtenerNombreBD()
         Dim hoy As String = Date.Now.Day & "-" & Date.Now.Month & "-" & Date.Now.Year
 
+        ' A second run on the same day finds the dated files of the first.
+        ventana.CompactarBasesDeDatos()
         ventana.CompactarBasesDeDatos()
 
         Assert.Equal({"Caribe-" & hoy & ".mdb", "Caribe.mdb"}, Directory.GetFiles(Privado).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n, StringComparer.Ordinal))
