@@ -937,9 +937,9 @@ Public Class Form1
         Dim conn As OleDbConnection
 
         If fechaLimite <= DateAdd(DateInterval.Month, -MESESBACKUP, Date.Now) Then
-            conn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;" & "Data Source = " & Application.StartupPath & "\Copias\" & nombreBd & ".mdb")
+            conn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;" & "Data Source = " & Application.StartupPath & "\Copias\" & nombreBd & ".mdb" & ";" & "Jet OLEDB:Database Password=" & passwordBD)
         Else
-            conn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;" & "Data Source = " & Application.StartupPath & "\Privado\" & nombreBd & ".mdb")
+            conn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;" & "Data Source = " & Application.StartupPath & "\Privado\" & nombreBd & ".mdb" & ";" & "Jet OLEDB:Database Password=" & passwordBD)
         End If
 
 

@@ -42,12 +42,6 @@ Public Module Ayuda
         Return textos
     End Function
 
-    Public Sub BorrarBases()
-        For Each carpeta As String In {Privado, Copias}
-            If Directory.Exists(carpeta) Then Directory.Delete(carpeta, True)
-        Next
-    End Sub
-
     ''' <summary>
     ''' Makes a database file from src/Privado.sql with the given rows.
     ''' </summary>
@@ -80,3 +74,25 @@ Public Module Ayuda
     End Function
 
 End Module
+
+''' <summary>
+''' Each test starts and ends with no database files beside the exe.
+''' </summary>
+Public MustInherit Class ConBases
+    Implements IDisposable
+
+    Public Sub New()
+        Dispose()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each carpeta As String In {Privado, Copias}
+            If Directory.Exists(carpeta) Then Directory.Delete(carpeta, True)
+        Next
+    End Sub
+
+    Protected Function Base(ByVal carpeta As String, ByVal nombre As String) As String
+        Return Path.Combine(carpeta, nombre & ".mdb")
+    End Function
+
+End Class

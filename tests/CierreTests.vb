@@ -5,7 +5,7 @@ Imports CierreBD
 ''' The closing as the user runs it from Form1, over databases made from src/Privado.sql.
 ''' </summary>
 Public Class CierreTests
-    Implements IDisposable
+    Inherits ConBases
 
     ' Rows older and newer than the cutoff of one year, with their line rows.
     Private ReadOnly ventas As String() = {
@@ -16,18 +16,6 @@ Public Class CierreTests
         "INSERT INTO linVentasBarraLibres VALUES (7), (8)",
         "INSERT INTO PizzasCompletas VALUES (3, '" & Hace(20) & "'), (4, '" & Hace(6) & "')",
         "INSERT INTO linPizzasHechas VALUES (3), (4)"}
-
-    Public Sub New()
-        BorrarBases()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        BorrarBases()
-    End Sub
-
-    Private Function Base(ByVal carpeta As String, ByVal nombre As String) As String
-        Return Path.Combine(carpeta, nombre & ".mdb")
-    End Function
 
     <Fact>
     Public Sub AlAbrirListaLosCierresYSalirCierraLaVentana()
