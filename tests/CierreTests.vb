@@ -146,7 +146,9 @@ Public Class CierreTests
         ventana.ObtenerNombreBD()
         Dim hoy As String = Date.Now.Day & "-" & Date.Now.Month & "-" & Date.Now.Year
 
-        ' A second run on the same day finds the dated files of the first.
+        ' A temp file left by a failed run is replaced, and a second run on the same day finds the
+        ' dated files of the first.
+        File.WriteAllText(Path.Combine(Privado, "Caribetemp.mdb"), "")
         ventana.CompactarBasesDeDatos()
         ventana.CompactarBasesDeDatos()
 
