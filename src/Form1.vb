@@ -437,10 +437,9 @@ Public Class Form1
                 conexion_bd.Open()
             End If
         Catch ex As Exception
-            ' On a failed open this returns without archiving anything, and ProcesoDepuracion
-            ' calls the delete step next regardless.
+            ' A failed open stops the closing here, before the delete step.
             Dim respuesta As MsgBoxResult = MsgBox("No se pudo INSERTAR las Tablas historicas:" & ex.Message)
-            Exit Sub
+            Throw
 
         End Try
 
@@ -527,8 +526,10 @@ Public Class Form1
 
         Catch ex As Exception
             ' The statements share no transaction. Tables copied before a failure stay in the
-            ' archive, the remaining ones are skipped, and the delete step still runs afterwards.
+            ' archive, the remaining ones are skipped, and the error stops the closing before the
+            ' delete step.
             Dim respuesta As MsgBoxResult = MsgBox("No se pudo INSERTAR/BORRAR las Tablas historicas:" & ex.Message)
+            Throw
         Finally
             If conexion_bd.State = ConnectionState.Open Then
                 conexion_bd.Close()
@@ -736,6 +737,7 @@ Public Class Form1
             con.Dispose()
         Catch ex As Exception
             MessageBox.Show("No se pudo INSERTAR las Tablas historicas:" & ex.Message)
+            Throw
         Finally
             If conexion_bd.State = ConnectionState.Open Then
                 conexion_bd.Close()
@@ -967,11 +969,11 @@ Public Class Form1
 
         Dim rutaOriginal As String = "C:\BONANZATPV\Privado"
         Dim rutaBase As String = Application.StartupPath & "\Privado\" & nombreBd & ".mdb"
-        File.Copy(rutaBase, rutaOriginal & "\Privado\" & nombreBd & "-" & DateTime.Now.ToString("dd-MM-yyyy") & ".mdb")
+        File.Copy(rutaBase, rutaOriginal & "\" & nombreBd & "-" & DateTime.Now.ToString("dd-MM-yyyy") & ".mdb")
 
         If File.Exists(Application.StartupPath & "\Copias\" & nombreBd & ".mdb") Then
 
-            File.Copy(Application.StartupPath & "\Copias\" & nombreBd & ".mdb", rutaOriginal & "\Privado\" & nombreBd & "Semanal" & DateTime.Now.ToString("dd-MM-yyyy") & ".mdb")
+            File.Copy(Application.StartupPath & "\Copias\" & nombreBd & ".mdb", rutaOriginal & "\" & nombreBd & "Semanal" & DateTime.Now.ToString("dd-MM-yyyy") & ".mdb")
 
         End If
     End Sub
@@ -1246,6 +1248,7 @@ Public Class Form1
         With e
             .Graphics.DrawRectangle(myPen, 0, 7, GroupBox1.ClientRectangle.Width - 1, GroupBox1.ClientRectangle.Height - 8)
         End With
+        myPen.Dispose()
 
     End Sub
 
@@ -1256,6 +1259,7 @@ Public Class Form1
         With e
             .Graphics.DrawRectangle(myPen, 0, 7, GroupBox2.ClientRectangle.Width - 1, GroupBox2.ClientRectangle.Height - 8)
         End With
+        myPen.Dispose()
 
     End Sub
 End Class

@@ -114,6 +114,22 @@ Public Class CierreTests
         Assert.Equal(libresArchivadas, Consultar(Base(Copias, nombre), "SELECT idVentaBarra FROM linVentasBarraLibres ORDER BY 1"))
     End Sub
 
+    ' The last table that each list archives is missing from an older archive.
+    <Theory>
+    <InlineData("Hosteleria", "PreciosSalsaHechasLibres")>
+    <InlineData("Caribe", "Arqueos")>
+    Public Sub SiNoSePuedeArchivarNoSeBorraNiSeAnotaElCierre(ByVal nombre As String, ByVal tabla As String)
+        CrearBase(Base(Privado, nombre), ventas.Concat({"INSERT INTO TiempoBase VALUES ('" & Hace(13) & "')"}).ToArray())
+        CrearBase(Base(Copias, nombre), "DROP TABLE " & tabla)
+        Dim ventana As New Form1
+        ventana.ObtenerNombreBD()
+
+        Assert.ThrowsAny(Of Exception)(Sub() Mensajes(AddressOf ventana.ProcesoDepuracion))
+
+        Assert.Equal("1,2", Consultar(Base(Privado, nombre), "SELECT idVenta FROM VentasDoExtras"))
+        Assert.Equal("", Consultar(Base(Privado, nombre), "SELECT numCierre FROM HistoricoFechasCierre"))
+    End Sub
+
     <Fact>
     Public Sub ElCierreSeAnotaConElNumeroSiguienteYNoSeRepiteEnElAnio()
         CrearBase(Base(Privado, "Hosteleria"), ventas.Concat({

@@ -34,7 +34,7 @@ Public Class VentasTests
         ' working folder here.
         Dim metodo As Reflection.MethodInfo = GetType(Form1).GetMethod("RealizarCopiaDeSeguridad")
         Dim il As Byte() = metodo.GetMethodBody().GetILAsByteArray()
-        Dim carpeta As String = (metodo.Module.ResolveString(BitConverter.ToInt32(il, Array.IndexOf(il, CByte(&H72)) + 1)) & "\Privado\").Replace("\"c, Path.DirectorySeparatorChar)
+        Dim carpeta As String = (metodo.Module.ResolveString(BitConverter.ToInt32(il, Array.IndexOf(il, CByte(&H72)) + 1)) & "\").Replace("\"c, Path.DirectorySeparatorChar)
         If Directory.Exists(carpeta) Then Directory.Delete(carpeta, True)
         Directory.CreateDirectory(carpeta)
         Dim ventana As New Form1

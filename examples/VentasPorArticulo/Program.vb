@@ -21,7 +21,7 @@ Module Program
         ' falls under the working folder here; it is made first.
         Dim metodo As Reflection.MethodInfo = GetType(Form1).GetMethod("RealizarCopiaDeSeguridad")
         Dim il As Byte() = metodo.GetMethodBody().GetILAsByteArray()
-        Dim carpeta As String = metodo.Module.ResolveString(BitConverter.ToInt32(il, Array.IndexOf(il, CByte(&H72)) + 1)) & "\Privado"
+        Dim carpeta As String = metodo.Module.ResolveString(BitConverter.ToInt32(il, Array.IndexOf(il, CByte(&H72)) + 1))
         IO.Directory.CreateDirectory(carpeta.Replace("\"c, IO.Path.DirectorySeparatorChar))
         formulario.RealizarCopiaDeSeguridad()
     End Sub
