@@ -32,14 +32,14 @@ Public Class Form1
         Panel5.Location = cmdAceptarEliminarDatosPrueba.Location
         frPidePassword.Location = Panel1.Location
 
-        ' This must come first because cargarPwdDirector and CargarCieeres open the file named
+        ' This must come first because cargarPwdDirector and CargarCierres open the file named
         ' from nombreBd.
         ObtenerNombreBD()
 
 
         cargarPwdDirector()
 
-        Call CargarCieeres()
+        Call CargarCierres()
 
 
     End Sub
@@ -319,7 +319,7 @@ Public Class Form1
     ''' Purges rows older than the cutoff from the live file for the Hosteleria-type databases. The
     ''' backup connection is opened and closed here, but every statement runs on the live one.
     ''' </summary>
-    Public Sub EliminarVentasAntiguasHostleria()
+    Public Sub EliminarVentasAntiguasHosteleria()
         Dim cadena As String = Application.StartupPath & "\Privado\" & nombreBd & ".mdb"
         Dim cadena_con_backup As String = Application.StartupPath & "\Copias\" & nombreBd & ".mdb"
         Dim conexion_bd As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;" & _
@@ -420,7 +420,7 @@ Public Class Form1
     End Sub
     ''' <summary>
     ''' Appends rows older than the cutoff to the archive for the Hosteleria-type databases, and
-    ''' must run before EliminarVentasAntiguasHostleria.
+    ''' must run before EliminarVentasAntiguasHosteleria.
     ''' </summary>
     Public Sub InsertarVentasAntiguasHosteleria()
         Dim fechaOld As Date = DateAdd(DateInterval.Month, -MESESBACKUP, Date.Now)
@@ -443,7 +443,7 @@ Public Class Form1
 
         End Try
 
-        ' Each table and filter here must match its delete in EliminarVentasAntiguasHostleria.
+        ' Each table and filter here must match its delete in EliminarVentasAntiguasHosteleria.
         ' That method's subqueries read the same header rows, so a table added to one list and not
         ' the other is either kept twice or removed without being archived.
         Try
@@ -1056,7 +1056,7 @@ Public Class Form1
                 If UCase(nombreBd).Contains("HOSTELERIA") Or
                     UCase(nombreBd).Contains("CAFE22BAR") Or
                     UCase(nombreBd).Contains("PARADOR") Then
-                    EliminarVentasAntiguasHostleria()
+                    EliminarVentasAntiguasHosteleria()
 
                 Else
                     EliminarVentasAntiguasTPV()
@@ -1071,7 +1071,7 @@ Public Class Form1
                     UCase(nombreBd).Contains("CAFE22BAR") Or
                     UCase(nombreBd).Contains("PARADOR") Then
                     InsertarVentasAntiguasHosteleria()
-                    EliminarVentasAntiguasHostleria()
+                    EliminarVentasAntiguasHosteleria()
                 Else
                     InsertarVentasAntiguasTpv()
                     EliminarVentasAntiguasTPV()
@@ -1153,7 +1153,7 @@ Public Class Form1
     End Sub
 
 
-    Public Sub CargarCieeres()
+    Public Sub CargarCierres()
         Dim cadenaConexion As String = Application.StartupPath & "\Privado\" & nombreBd & ".mdb"
         Dim conexionnomina As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;" & _
                                                      "Data Source = " & cadenaConexion & ";" & _
