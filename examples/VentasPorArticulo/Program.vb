@@ -1,7 +1,7 @@
 Imports CierreBD
 
 ''' <summary>
-''' The larger program's part in jobs 8 to 10: a date range from frmFechas, the sales per article in
+''' The larger program's part: a date range from frmFechas, the sales per article in
 ''' it, and the dated backup copies. Form1 looks for the database in Privado beside this exe.
 ''' </summary>
 Module Program
