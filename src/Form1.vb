@@ -1129,7 +1129,8 @@ Public Class Form1
 
             ' The highest numCierre gives the next one: 3 gives 4, only nulls give 2, and an empty
             ' table inserts 1 through the Else branch.
-            numCierre = IIf(IsDBNull(dt.Compute("MAX(numCierre)", "")), 1, dt.Compute("MAX(numCierre)", ""))
+            Dim maximo As Object = dt.Compute("MAX(numCierre)", "")
+            numCierre = IIf(IsDBNull(maximo), 1, maximo)
             numCierre = numCierre + 1
 
             Dim comand As New OleDbCommand("INSERT INTO HistoricoFechasCierre (FechaInforme,FechaCierre,numCierre) values ('" & Date.Now.ToString("MM/dd/yyyy") & "','" & Date.Now.ToString("MM/dd/yyyy") & "'," & numCierre & ")", conexionnomina)
